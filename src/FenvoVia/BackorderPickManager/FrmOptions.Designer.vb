@@ -26,7 +26,7 @@ Partial Class FrmOptions
         Me.lblCoreName = New DevExpress.XtraEditors.LabelControl()
         Me.lblSeparator = New System.Windows.Forms.Label()
         Me.btnSubmit = New DevExpress.XtraEditors.SimpleButton()
-        Me.oskbMain = New RenleTro.OnScreenKeyboardButton()
+        Me.oskbMain = New NorthernApex.OnScreenKeyboardButton()
         Me.lblCurrentUser = New DevExpress.XtraEditors.LabelControl()
         Me.cbUsers = New DevExpress.XtraEditors.ComboBoxEdit()
         CType(Me.txtCoreName.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -154,7 +154,7 @@ Partial Class FrmOptions
     Friend WithEvents lblCoreName As DevExpress.XtraEditors.LabelControl
     Friend WithEvents lblSeparator As Label
     Friend WithEvents btnSubmit As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents oskbMain As RenleTro.OnScreenKeyboardButton
+    Friend WithEvents oskbMain As NorthernApex.OnScreenKeyboardButton
     Friend WithEvents lblCurrentUser As DevExpress.XtraEditors.LabelControl
     Friend WithEvents cbUsers As DevExpress.XtraEditors.ComboBoxEdit
 End Class

@@ -1,5 +1,5 @@
-Imports RenleTro.Windows.Forms
-Imports RenleTro.GalaxyTrack.FenvoVia.Core
+Imports NorthernApex.Windows.Forms
+Imports NorthernApex.GalaxyTrack.FenvoVia.Core
 
 Namespace FenvoVia.BackorderPickManager
 Public Class FrmOptions

@@ -23,7 +23,7 @@ Partial Class FrmSubmission
         Me.lblSeparator = New System.Windows.Forms.Label()
         Me.txtInfo = New DevExpress.XtraEditors.TextEdit()
         Me.btnSubmit = New DevExpress.XtraEditors.SimpleButton()
-        Me.oskbMain = New RenleTro.OnScreenKeyboardButton()
+        Me.oskbMain = New NorthernApex.OnScreenKeyboardButton()
         Me.lblPrompt = New DevExpress.XtraEditors.LabelControl()
         CType(Me.txtInfo.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -104,7 +104,7 @@ Partial Class FrmSubmission
     Friend WithEvents lblSeparator As Label
     Friend WithEvents txtInfo As DevExpress.XtraEditors.TextEdit
     Friend WithEvents btnSubmit As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents oskbMain As RenleTro.OnScreenKeyboardButton
+    Friend WithEvents oskbMain As NorthernApex.OnScreenKeyboardButton
     Friend WithEvents lblPrompt As DevExpress.XtraEditors.LabelControl
 End Class
 End Namespace

@@ -2,7 +2,7 @@ Namespace FenvoVia.BackorderPickManager
 Public Class FrmSubmission
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private validator As RenleTro.Windows.Forms.FormValidator
+    Private validator As NorthernApex.Windows.Forms.FormValidator
     ''' <summary>
     ''' Set this before the form is shown: OnLoad turns it into the text check once, so later
     ''' changes are not seen.
@@ -11,7 +11,7 @@ Public Class FrmSubmission
 
     Protected Overrides Sub OnLoad(e As EventArgs)
         MyBase.OnLoad(e)
-        validator = New RenleTro.Windows.Forms.FormValidator
+        validator = New NorthernApex.Windows.Forms.FormValidator
         Createregexes()
     End Sub
 
@@ -22,7 +22,7 @@ Public Class FrmSubmission
 
     Private Function FormValid() As Boolean
         If Not validator.IsControlValid(Me.txtInfo) Then
-            RenleTro.Windows.Forms.BigMessageBox.Show("Must be INT LESS THAN or EQUAL to the assigned quantity.", "Invalid Field", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, 0)
+            NorthernApex.Windows.Forms.BigMessageBox.Show("Must be INT LESS THAN or EQUAL to the assigned quantity.", "Invalid Field", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, 0)
             Me.txtInfo.Select()
             Return False
         Else
