@@ -230,7 +230,7 @@ Partial Friend Class EvaluationLicenseProvider
 
 	End Class
 
-	Friend Class EvaluationState
+	Partial Friend Class EvaluationState
 		Friend IssueDate As DateTime = DateTime.Now
 		Friend UpdateDate As DateTime = DateTime.Now
 		''' <summary>

@@ -5,6 +5,7 @@ Imports NorthernApex.GalaxyTrack.FenvoVia.Core.IMS
 Imports NorthernApex.Windows.Forms
 
 Namespace FenvoVia.BackorderPickManager
+<LicenseProvider(GetType(Licensing.EvaluationLicenseProvider))>
 Public Class FrmMain
     Private withoptions As FrmOptions
 
