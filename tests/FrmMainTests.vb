@@ -13,7 +13,9 @@ Public Class FrmMainTests
         ' SO-1005's item is not in the item master list.
         Assert.Equal({"SO-1001", "SO-1002", "SO-1003", "SO-1004", "SO-1006", "SO-1007", "SO-1008"}, SalesOrders())
         Assert.Equal("S1", Row("SO-1007").Cells(7).Tag)
+        Assert.IsType(Of Bitmap)(Row("SO-1007").Cells(7).Value)
         Assert.Null(Row("SO-1004").Cells(7).Tag)
+        Assert.NotNull(Form.btnExit.ImageOptions.Image)
         Assert.True(Form.btnRefresh.Enabled AndAlso Form.btnMarkReady.Enabled)
         Assert.Matches("^Version \d+\.\d+\.\d+\.\d+$", Form.bsiVersion.Caption)
         Assert.Contains("Hardware ID: ", File.ReadAllText(LogFile))
