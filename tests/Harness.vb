@@ -11,6 +11,7 @@ Public Class MainFormTest
     Protected ReadOnly Captions As New List(Of String)
     Protected Form As FrmMain
     Private ReadOnly _steps As New Queue(Of Tuple(Of Func(Of Form, Boolean), Action(Of Form)))
+    Private ReadOnly _dialogs As New List(Of Form)
     Private WithEvents _timer As New Timer With {.Interval = 50}
 
     Private Shared Function UseOwnAppData() As String
@@ -92,12 +93,16 @@ Public Class MainFormTest
         Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault()
         If _steps.Count = 0 OrElse top Is Nothing OrElse Not _steps.Peek().Item1.Invoke(top) Then Return
         Dim act As Action(Of Form) = _steps.Dequeue().Item2
+        _dialogs.Add(top)
         top.BeginInvoke(Sub() act(top))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         _timer.Dispose()
+        ' Dialogs are disposed here, not left to the finalizer after their owner has gone.
+        _dialogs.ForEach(Sub(dialog) dialog.Dispose())
         If Form IsNot Nothing AndAlso Not Form.IsDisposed Then Form.Close()
+        Directory.Delete(Folder, True)
         Assert.Empty(_steps)
     End Sub
 End Class
