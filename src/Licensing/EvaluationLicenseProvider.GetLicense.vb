@@ -16,11 +16,12 @@ Partial Friend Class EvaluationLicenseProvider
     ''' </summary>
     Public Overrides Function GetLicense(context As LicenseContext, type As Type, instance As Object, allowExceptions As Boolean) As License
         Dim folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), ConfigKeys.ProductKey)
+        Dim licenceFile As String = Path.Combine(folder, ConfigKeys.LicenseeKey)
         Dim recordFile As String = Path.Combine(folder, ConfigKeys.HeaderKey)
         Dim state As New EvaluationState
 
-        If File.Exists(Path.Combine(folder, ConfigKeys.LicenseeKey)) Then
-            If Not New LicenseOptions().VerifySignature(File.ReadAllBytes(Path.Combine(folder, ConfigKeys.LicenseeKey))) Then
+        If File.Exists(licenceFile) Then
+            If Not New LicenseOptions().VerifySignature(File.ReadAllBytes(licenceFile)) Then
                 Return Refuse(type, instance, allowExceptions, "The licence file's signature is not valid.")
             End If
             state.Licensed = True
