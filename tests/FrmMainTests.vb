@@ -12,6 +12,7 @@ Public Class FrmMainTests
         Assert.Equal(Color.Green, Form.bsiUserStatus.BackColor)
         ' SO-1005's item is not in the item master list.
         Assert.Equal({"SO-1001", "SO-1002", "SO-1003", "SO-1004", "SO-1006", "SO-1007", "SO-1008"}, SalesOrders())
+        Assert.All(Form.dgvBackorderPick.Rows.Cast(Of DataGridViewRow)(), Sub(row) Assert.True(row.Height >= row.GetPreferredHeight(row.Index, DataGridViewAutoSizeRowMode.AllCells, True)))
         Assert.Equal("S1", Row("SO-1007").Cells(7).Tag)
         Assert.IsType(Of Bitmap)(Row("SO-1007").Cells(7).Value)
         Assert.Null(Row("SO-1004").Cells(7).Tag)

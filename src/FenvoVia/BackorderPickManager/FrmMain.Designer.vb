@@ -431,6 +431,7 @@ Partial Class FrmMain
         Me.dgvBackorderPick.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
         DataGridViewCellStyle1.Font = New System.Drawing.Font("Segoe UI", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.dgvBackorderPick.RowsDefaultCellStyle = DataGridViewCellStyle1
+        Me.dgvBackorderPick.RowTemplate.Height = 40
         Me.dgvBackorderPick.ScrollBars = System.Windows.Forms.ScrollBars.Horizontal
         Me.dgvBackorderPick.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgvBackorderPick.Size = New System.Drawing.Size(1116, 372)
