@@ -11,10 +11,12 @@ Public Class DialogTests
         Dim other = XDocument.Load(endpoint & ".xml")
         other.Root.Add(New XElement("ItemMaster", New XAttribute("ItemID", "NEW-002")))
         other.Save(endpoint & ".xml")
-        Dim key As String = Nothing, users As String() = Nothing, preselected As String = Nothing
+        Dim key As String = Nothing, users As String() = Nothing, preselected As String = Nothing, typing As Boolean
         OnDialog(Function(f) TypeOf f Is FrmOptions,
                  Sub(f)
                      Dim options = DirectCast(f, FrmOptions)
+                     options.oskbMain.PerformClick()
+                     typing = options.txtCoreName.Focused
                      key = options.lblActivationKey.Text
                      users = options.cbUsers.Properties.Items.Cast(Of String)().ToArray()
                      preselected = options.cbUsers.SelectedText
@@ -23,6 +25,7 @@ Public Class DialogTests
                      options.btnSubmit.PerformClick()
                  End Sub)
         Form.btnOptions.PerformClick()
+        Assert.True(typing)
         Assert.Contains("Hardware ID: " & key, File.ReadAllText(LogFile))
         Assert.Equal({"Ann Walker", "Ben Ortiz", "Cara Lund"}, users)
         Assert.Equal("Ann Walker", preselected)
@@ -54,9 +57,11 @@ Public Class DialogTests
 
     <Fact>
     Public Sub SubmissionClosesWithOkOnlyForTheAssignedQuantity()
-        Dim submission As New FrmSubmission With {.sentQty = 5}
+        Dim submission As New FrmSubmission With {.sentQty = 5}, typing As Boolean
         OnDialog(Function(f) f Is submission,
                  Sub(f)
+                     submission.oskbMain.PerformClick()
+                     typing = submission.txtInfo.Focused
                      submission.txtInfo.Text = "3"
                      submission.btnSubmit.PerformClick()
                  End Sub)
@@ -68,5 +73,6 @@ Public Class DialogTests
                  End Sub)
         Assert.Equal(DialogResult.OK, submission.ShowDialog())
         Assert.Equal({"Invalid Field"}, Captions)
+        Assert.True(typing)
     End Sub
 End Class

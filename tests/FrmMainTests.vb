@@ -71,6 +71,8 @@ Public Class FrmMainTests
     <Fact>
     Public Sub SearchShowsJustTheTickedItemsLines()
         Start()
+        Form.OnScreenKeyboardButton4.PerformClick()
+        Assert.True(Form.cbItemIDs.ContainsFocus)
         Tick("BRK-100", "HNG-220")
         Form.btnSearchItem.PerformClick()
         Assert.Equal({"SO-1001", "SO-1003", "SO-1004", "SO-1007"}, SalesOrders())

@@ -541,7 +541,7 @@ Partial Class FrmMain
         'OnScreenKeyboardButton4
         '
         Me.OnScreenKeyboardButton4.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.OnScreenKeyboardButton4.FocusControl = Me.OnScreenKeyboardButton4
+        Me.OnScreenKeyboardButton4.FocusControl = Me.cbItemIDs
         Me.OnScreenKeyboardButton4.Location = New System.Drawing.Point(782, 58)
         Me.OnScreenKeyboardButton4.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
         Me.OnScreenKeyboardButton4.Name = "OnScreenKeyboardButton4"

@@ -94,7 +94,7 @@ Partial Class FrmOptions
         '
         'oskbMain
         '
-        Me.oskbMain.FocusControl = Me.oskbMain
+        Me.oskbMain.FocusControl = Me.txtCoreName
         Me.oskbMain.Location = New System.Drawing.Point(406, 203)
         Me.oskbMain.Margin = New System.Windows.Forms.Padding(4)
         Me.oskbMain.Name = "oskbMain"

@@ -65,7 +65,7 @@ Partial Class FrmSubmission
         'oskbMain
         '
         Me.oskbMain.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.oskbMain.FocusControl = Me.oskbMain
+        Me.oskbMain.FocusControl = Me.txtInfo
         Me.oskbMain.Location = New System.Drawing.Point(314, 70)
         Me.oskbMain.Margin = New System.Windows.Forms.Padding(4)
         Me.oskbMain.Name = "oskbMain"
