@@ -146,6 +146,10 @@ Public Class FrmMainTests
         Assert.Equal(8, SalesOrders().Length)
         Assert.Equal("SO-1009", SalesOrders().Last())
         Assert.Equal("S1", Row("SO-1004").Cells(7).Tag)
+        ' With the core gone, Refresh keeps the lines it has.
+        File.Move(Store, Store & ".away")
+        Form.btnRefresh.PerformClick()
+        Assert.Equal(8, SalesOrders().Length)
     End Sub
 
     <Fact>

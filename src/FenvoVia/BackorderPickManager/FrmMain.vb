@@ -259,10 +259,11 @@ Public Class FrmMain
         dgvBackorderPick.Rows.Clear()
 
         Dim backOrderResp As BackOrderItemListResponse = Nothing
-        _coreClient.GetCurrentBackOrderItems(backOrderResp)
-        ' The cache is replaced, and only lines whose item is in the loaded item master list get a
-        ' row.
-        backOrderItemMasterList = backOrderResp.ItemList
+        ' The cache is replaced when the core answers, and only lines whose item is in the loaded
+        ' item master list get a row.
+        If _coreClient.GetCurrentBackOrderItems(backOrderResp) Then
+            backOrderItemMasterList = backOrderResp.ItemList
+        End If
 
         For Each backOrderPickItem In backOrderItemMasterList                    'search for items in the BOPickList table that match the master SKU
 
@@ -370,8 +371,9 @@ Public Class FrmMain
                     End If
 
                     Dim backOrderResp As BackOrderItemListResponse = Nothing
-                    _coreClient.GetCurrentBackOrderItems(backOrderResp)
-                    backOrderItemMasterList = backOrderResp.ItemList
+                    If _coreClient.GetCurrentBackOrderItems(backOrderResp) Then
+                        backOrderItemMasterList = backOrderResp.ItemList
+                    End If
 
                     For Each backOrderPickItem In backOrderItemMasterList                    'search for items in the BOPickList table that match the master SKU
                         For Each pickItem As ItemMaster In pickItemList
