@@ -176,10 +176,13 @@ Public Class FrmMainTests
                         Next
                     End Sub)
         Assert.Equal(50, Form.dgvPickScrollBar.Maximum)
-        Dim raise = Sub(control As Control, value As Integer) control.GetType().GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {New ScrollEventArgs(ScrollEventType.ThumbPosition, value)})
-        raise(Form.dgvPickScrollBar, 10)
+        Dim raise = Sub(control As Control, value As Integer, orientation As ScrollOrientation) control.GetType().GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {New ScrollEventArgs(ScrollEventType.ThumbPosition, 0, value, orientation)})
+        raise(Form.dgvPickScrollBar, 10, ScrollOrientation.VerticalScroll)
         Assert.Equal(10, Form.dgvBackorderPick.FirstDisplayedScrollingRowIndex)
-        raise(Form.dgvBackorderPick, 5)
+        raise(Form.dgvBackorderPick, 5, ScrollOrientation.VerticalScroll)
+        Assert.Equal(5, Form.dgvPickScrollBar.Value)
+        ' A horizontal scroll's pixel offset leaves the bar alone.
+        raise(Form.dgvBackorderPick, 200, ScrollOrientation.HorizontalScroll)
         Assert.Equal(5, Form.dgvPickScrollBar.Value)
     End Sub
 End Class

@@ -450,8 +450,10 @@ Public Class FrmMain
 
     Private Sub dgvBackorderPick_Scroll(sender As Object, e As ScrollEventArgs) Handles dgvBackorderPick.Scroll
 
-        ' Keeps the external bar in step when the grid scrolls by wheel or keyboard.
-        dgvPickScrollBar.Value = e.NewValue
+        ' Keeps the external bar in step when the grid scrolls vertically by wheel or keyboard.
+        If e.ScrollOrientation = ScrollOrientation.VerticalScroll Then
+            dgvPickScrollBar.Value = e.NewValue
+        End If
 
     End Sub
 
