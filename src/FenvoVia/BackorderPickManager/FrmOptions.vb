@@ -41,7 +41,7 @@ Public Class FrmOptions
         For Each UserRec As UserRecord In mlUsers
             If UserRec.UserID = App.Configuration.SavedUserID Then
                 mActiveUser = UserRec
-                cbUsers.SelectedItem = mActiveUser
+                cbUsers.SelectedItem = mActiveUser.UserName
                 cbUsers.SelectedText = mActiveUser.UserName
             End If
         Next
@@ -105,7 +105,7 @@ Public Class FrmOptions
         For Each UserRec As UserRecord In mlUsers
             ' Users are matched by display name, so with duplicate names the last matching record
             ' wins. A name with no matching record keeps the previous selection.
-            If Me.cbUsers.SelectedText = UserRec.UserName Then
+            If Me.cbUsers.SelectedItem = UserRec.UserName Then
                 mActiveUser = UserRec
             End If
         Next
