@@ -159,10 +159,9 @@ Public Class FrmMain
             ' The client is rebuilt only when the endpoint changed. Handlers are detached first so
             ' the old client's shutdown does not update the status bar.
             If connection <> App.Configuration.CoreEndPointName Then
-                RemoveHandler _coreClient.ConnectionStatusChanged, AddressOf Core_ConnectionStatusChanged
-                RemoveHandler _coreClient.AuthenticationChanged, AddressOf Core_AuthenticationChanged
-
                 If _coreClient IsNot Nothing Then
+                    RemoveHandler _coreClient.ConnectionStatusChanged, AddressOf Core_ConnectionStatusChanged
+                    RemoveHandler _coreClient.AuthenticationChanged, AddressOf Core_AuthenticationChanged
                     _coreClient.ShutdownWithWait(1000)
                 End If
 
@@ -176,6 +175,8 @@ Public Class FrmMain
                 _savedHardwareID = _hardwareID
 
 
+                Logger.AppLogger.Clear()
+                Logger.AppLogger.Add(New Logger.FileLogger(Logger.LogLevel.Debug))
                 Logger.AppLogger.Add(New Logger.FileLogger(Logger.LogLevel.Error))
                 Logger.AppLogger.LogMsg(Logger.LogLevel.Error, "Hardware ID: {0}", _hardwareID)
 
@@ -190,6 +191,7 @@ Public Class FrmMain
                 Return
             End If
 
+            _loggedInUser = Nothing
             For Each user In userList
                 If user.UserID = App.Configuration.SavedUserID Then
                     _loggedInUser = user
