@@ -68,11 +68,17 @@ Public Class DialogTests
         Answer("OK")
         OnDialog(Function(f) f Is submission,
                  Sub(f)
+                     submission.txtInfo.Text = "15"
+                     submission.btnSubmit.PerformClick()
+                 End Sub)
+        Answer("OK")
+        OnDialog(Function(f) f Is submission,
+                 Sub(f)
                      submission.txtInfo.Text = "5"
                      submission.btnSubmit.PerformClick()
                  End Sub)
         Assert.Equal(DialogResult.OK, submission.ShowDialog())
-        Assert.Equal({"Invalid Field"}, Captions)
+        Assert.Equal({"Invalid Field", "Invalid Field"}, Captions)
         Assert.True(typing)
     End Sub
 End Class

@@ -17,7 +17,7 @@ Public Class FrmSubmission
 
 #Region "Validation Regex"
     Private Sub Createregexes()
-        Me.validator.AddCustomRegEx(Me.txtInfo, CStr(sentQty), "Pick quantity is different than assigned quantity.", False)
+        Me.validator.AddCustomRegEx(Me.txtInfo, "^" & CStr(sentQty) & "$", "Pick quantity is different than assigned quantity.", False)
     End Sub
 
     Private Function FormValid() As Boolean
