@@ -7,13 +7,13 @@ Imports NorthernApex.Windows.Forms
 Namespace FenvoVia.BackorderPickManager
 <LicenseProvider(GetType(Licensing.EvaluationLicenseProvider))>
 Public Class FrmMain
-    Private withoptions As FrmOptions
+    Private optionsForm As FrmOptions
 
     Private _coreClient As IMSCoreClientControl
     Private _savedHardwareID As String = ""
 
     Private _loggedInUser As UserRecord
-    Private pickItem() As String
+    Private selectedItemIDs() As String
 
     Private pickItemList As New List(Of ItemMaster)
     Private itemConversion As New List(Of ItemUnitMeasure)
@@ -87,14 +87,14 @@ Public Class FrmMain
     'Load the backorder items for the items selected in the combo box
     Private Sub btnSearchItem_Click(sender As Object, e As EventArgs) Handles btnSearchItem.Click
 
-        If pickItem Is Nothing Then
+        If selectedItemIDs Is Nothing Then
             Return
         End If
 
         ' More than 1000 entries need a confirmation, because each one is a core call plus a scan
         ' of the whole cached list.
-        If pickItem.Length > 1000 Then
-            If BigMessageBox.Show(String.Format("You have selected to process {0} items. This may take a while to process.", pickItem.Length), "Many Items", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions)) = DialogResult.No Then
+        If selectedItemIDs.Length > 1000 Then
+            If BigMessageBox.Show(String.Format("You have selected to process {0} items. This may take a while to process.", selectedItemIDs.Length), "Many Items", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions)) = DialogResult.No Then
                 Return
             End If
         End If
@@ -105,21 +105,19 @@ Public Class FrmMain
         ' only. For example, 10 rows give Maximum 13.
         dgvPickScrollBar.Maximum = dgvBackorderPick.RowCount + 3
 
-        For Each thingy In pickItem   'each thingy is the one item selected from the combo box'
-            If thingy = "" Then
+        For Each selectedItemID In selectedItemIDs   'each selectedItemID is one item selected from the combo box'
+            If selectedItemID = "" Then
                 Continue For
             End If
 
             Dim readresponse As ItemMasterResponse = Nothing
-            ' This local ItemMaster shadows the pickItem field, so inside this loop pickItem means
-            ' the item read from the core, not the selected ID array.
             Dim pickItem As New ItemMaster
             ' IDs the core cannot read are skipped without a message.
-            If _coreClient.ReadItemMaster(thingy, readresponse) Then 'get the master item from the core
+            If _coreClient.ReadItemMaster(selectedItemID, readresponse) Then 'get the master item from the core
                 pickItem = readresponse.Item                         'the one item to load the backorder items for
 
                 For Each backOrderPickItem In backOrderItemMasterList                    'search for items in the BOPickList table that match the master SKU
-                    If backOrderPickItem.ItemID = thingy Then
+                    If backOrderPickItem.ItemID = selectedItemID Then
                         ' Inserting at index 0 makes Rows(0) the row just added. Cells 0 to 6
                         ' follow the designer column order, and cell 6 is the hidden SOKey column
                         ' read back by Mark Ready.
@@ -152,9 +150,9 @@ Public Class FrmMain
         Dim connection As String = App.Configuration.CoreEndPointName
         Dim username As String = App.Configuration.SavedUserID
 
-        withoptions = New FrmOptions(_savedHardwareID, userList)
+        optionsForm = New FrmOptions(_savedHardwareID, userList)
 
-        If withoptions.ShowDialog = DialogResult.OK Then
+        If optionsForm.ShowDialog = DialogResult.OK Then
 
             ' The client is rebuilt only when the endpoint changed. Handlers are detached first so
             ' the old client's shutdown does not update the status bar.
@@ -165,20 +163,20 @@ Public Class FrmMain
                     _coreClient.ShutdownWithWait(1000)
                 End If
 
-                Dim _hardwareID As String
+                Dim newHardwareID As String
 
                 ' These flags differ from the startup call. _savedHardwareID always holds the ID
                 ' of the client currently in use.
-                _hardwareID = HardwareID.GetHardwareID(True, True, True, True, True, False)
+                newHardwareID = HardwareID.GetHardwareID(True, True, True, True, True, False)
 
-                _coreClient = New IMSCoreClientControl(App.Configuration.CoreEndPointName, _hardwareID)
-                _savedHardwareID = _hardwareID
+                _coreClient = New IMSCoreClientControl(App.Configuration.CoreEndPointName, newHardwareID)
+                _savedHardwareID = newHardwareID
 
 
                 Logger.AppLogger.Clear()
                 Logger.AppLogger.Add(New Logger.FileLogger(Logger.LogLevel.Debug))
                 Logger.AppLogger.Add(New Logger.FileLogger(Logger.LogLevel.Error))
-                Logger.AppLogger.LogMsg(Logger.LogLevel.Error, "Hardware ID: {0}", _hardwareID)
+                Logger.AppLogger.LogMsg(Logger.LogLevel.Error, "Hardware ID: {0}", newHardwareID)
 
                 AddHandler _coreClient.AuthenticationChanged, AddressOf Core_AuthenticationChanged
                 AddHandler _coreClient.ConnectionStatusChanged, AddressOf Core_ConnectionStatusChanged
@@ -442,11 +440,11 @@ Public Class FrmMain
 #End Region
 
 
-    Private Sub cbItemIDs_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbItemIDs.EditValueChanged
+    Private Sub cbItemIDs_EditValueChanged(sender As Object, e As EventArgs) Handles cbItemIDs.EditValueChanged
         ' The checked combo's edit value text is split on spaces into one entry per item ID. Blank
         ' entries are skipped by the search loop. Until the first edit the field stays Nothing,
         ' and Search returns early.
-        pickItem = cbItemIDs.EditValue.ToString.Replace("System.Object[]", "").Split(New Char() {" "c})  'parse the checklistbox to find the selected itemID from the checklist box'
+        selectedItemIDs = cbItemIDs.EditValue.ToString.Replace("System.Object[]", "").Split(New Char() {" "c})  'parse the checklistbox to find the selected itemID from the checklist box'
 
     End Sub
 
