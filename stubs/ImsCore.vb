@@ -34,9 +34,6 @@ Namespace NorthernApex.GalaxyTrack.FenvoVia.Core
         Public Property Type As ActivityType
         Public Property UserID As String
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(type As ActivityType, userID As String)
             Me.Type = type
             Me.UserID = userID

@@ -94,7 +94,7 @@ Public Class FrmMain
         ' More than 1000 entries need a confirmation, because each one is a core call plus a scan
         ' of the whole cached list.
         If selectedItemIDs.Length > 1000 Then
-            If BigMessageBox.Show(String.Format("You have selected to process {0} items. This may take a while to process.", selectedItemIDs.Length), "Many Items", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions)) = DialogResult.No Then
+            If BigMessageBox.Show(String.Format("You have selected to process {0} items. This may take a while to process.", selectedItemIDs.Length), "Many Items", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, 0) = DialogResult.No Then
                 Return
             End If
         End If
@@ -207,7 +207,7 @@ Public Class FrmMain
             Return
         End If
 
-        If BigMessageBox.Show("Do you want to mark all selected items as ready to pack?", "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions)) = DialogResult.No Then
+        If BigMessageBox.Show("Do you want to mark all selected items as ready to pack?", "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, 0) = DialogResult.No Then
             Return
         End If
 
@@ -232,16 +232,14 @@ Public Class FrmMain
                 ' With no user selected, the status change is still made but no user activity is
                 ' logged.
                 If _loggedInUser IsNot Nothing Then
-                    Dim userActivity As New UserActivity
-
                     _coreClient.LogUserActivity(New UserActivity(UserActivity.ActivityType.BackorderStatusChange, _loggedInUser.UserID), rsp) 'update the core as to what user just marked the sales order as ready to pack
                 End If
 
-                BigMessageBox.Show(String.Format("The Sales Order has been marked as Ready to Pack."), "Ready to Pack", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
+                BigMessageBox.Show("The Sales Order has been marked as Ready to Pack.", "Ready to Pack", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, 0)
 
             Else
                 ' On failure the response is read as a CoreMessage to get its error text.
-                BigMessageBox.Show(String.Format("There was a problem marking the sales order as ready to pack. Error Message: {0}", CType(rsp, CoreMessage).ErrMsg), "Ready to Pack", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
+                BigMessageBox.Show(String.Format("There was a problem marking the sales order as ready to pack. Error Message: {0}", CType(rsp, CoreMessage).ErrMsg), "Ready to Pack", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, 0)
                 Logger.AppLogger.LogMsg(Logger.LogLevel.Error, "{0} Error marking Sales Order as Ready to Pack. Message: {1}", Me.Text, CType(rsp, CoreMessage).ErrMsg)
             End If
 
