@@ -12,11 +12,11 @@ Public Class FrmSubmission
     Protected Overrides Sub OnLoad(e As EventArgs)
         MyBase.OnLoad(e)
         validator = New NorthernApex.Windows.Forms.FormValidator
-        Createregexes()
+        CreateRegexes()
     End Sub
 
 #Region "Validation Regex"
-    Private Sub Createregexes()
+    Private Sub CreateRegexes()
         Me.validator.AddCustomRegEx(Me.txtInfo, "^" & CStr(sentQty) & "$", "Pick quantity is different than assigned quantity.", False)
     End Sub
 
